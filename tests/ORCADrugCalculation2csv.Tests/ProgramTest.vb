@@ -7,7 +7,7 @@ Imports ORCA_DrugCalculation2csv
 
 ' Drives the program as a user would: a timer answers its dialogs and message boxes, and each test
 ' starts from a program folder with fndata.dat, a settings file that points at the stand-in ORCA
-' database and nothing else, and empty ORCA tables.
+' database and nothing else, and empty ORCA tables, which it leaves empty.
 Public MustInherit Class ProgramTest
     Implements IDisposable
 
@@ -44,6 +44,7 @@ Public MustInherit Class ProgramTest
             Open.Dispose()
         Next
         If NpgsqlConn IsNot Nothing Then NpgsqlConn.Dispose()
+        Sql("TRUNCATE tbl_sryact, tbl_sryacct_main, tbl_tensu, tbl_ptnum")
         For Each Name As String In {Get_AppExeName2() & ".ini", Get_AppExeName2() & ".log", "fndata.dat", "manual.pdf"}
             File.Delete(AppFile(Name))
         Next
