@@ -61,9 +61,13 @@ Public Class CsvTests
     Public Sub TheStartRunSearchesTodayWritesTheCsvAndCloses()
         strOutForder = OutFolder
         Put_Sys()
-        OnDialog(Of frmKaniPass)(Sub(Pass) Pass.cmdTrial.PerformClick())
-
-        Global.ORCA_DrugCalculation2csv.My.MyApplication.Main({"START"})
+        ' On a thread of its own, as My.Application (which keeps the command line) is one per thread.
+        Dim Run As New Threading.Thread(Sub()
+                                            OnDialog(Of frmKaniPass)(Sub(Pass) Pass.cmdTrial.PerformClick())
+                                            Global.ORCA_DrugCalculation2csv.My.MyApplication.Main({"START"})
+                                        End Sub)
+        Run.Start()
+        Run.Join()
 
         Assert.Equal("START", strStartUpCommand)
         Assert.Empty(Messages)
