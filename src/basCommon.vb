@@ -246,7 +246,11 @@ Module basCommon
         If NewVersion > My.Application.Info.Version Then
             If MessageBox.Show("新しいバージョン " & NewVersion.ToString & " があります。" & vbCrLf & "ページを開きますか？",
                                "バージョンアップ確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                System.Diagnostics.Process.Start(strUpdateURL)
+                Try
+                    System.Diagnostics.Process.Start(strUpdateURL)
+                Catch ex As Exception
+                    r1 = Log_Write("Auto_Update エラー", ex.Message)
+                End Try
             End If
         Else
             MessageBox.Show("最新のバージョンです。", "バージョンアップ確認", MessageBoxButtons.OK, MessageBoxIcon.Information)
