@@ -28,7 +28,9 @@ Public Class StartTests
     <Fact>
     Public Sub PastTheTrialTheDialogEndsTheProgram()
         Dim TrialEnabled As Boolean = True
-        WritePrivateProfileString("KaniPass", "FirstDay", Date.Today.AddDays(-intFreeDay).ToString("yyyyMMdd"), Get_IniPath())
+        ' As frmMain sets it: a first day 7 days ago leaves none of the 7 days.
+        intFreeDay = 7
+        WritePrivateProfileString("KaniPass", "FirstDay", Date.Today.AddDays(-7).ToString("yyyyMMdd"), Get_IniPath())
 
         OnDialog(Of frmKaniPass)(Sub(Pass)
                                      TrialEnabled = Pass.cmdTrial.Enabled
