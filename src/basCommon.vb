@@ -117,7 +117,7 @@ Module basCommon
     End Function
 
     ''' <summary>
-    ''' SQL実行 intMode 1:NpgsqlDataRdrに読み込む それ以外:更新
+    ''' SQL実行 intMode 1:NpgsqlDataRdrに読み込む
     ''' </summary>
     ''' <returns>0:正常 -1:エラー(NpgsqlErrorMsgにメッセージ)</returns>
     Public Function Execute_QueryNpgSQL(ByVal strSQL As String, ByVal intMode As Integer) As Integer
@@ -135,8 +135,6 @@ Module basCommon
 
             If intMode = 1 Then
                 NpgsqlDataRdr = NpgsqlCmd.ExecuteReader()
-            Else
-                NpgsqlCmd.ExecuteNonQuery()
             End If
 
         Catch ex As Exception
