@@ -24,6 +24,7 @@ Module basORCA_DrugCalculation2csv
         ' the saved export file name.
         Dim strFileName As String = Get_AppPath2() & "\fndata.dat"
         Dim J As Integer = 0
+        Dim Entries As FileIO.TextFieldParser = Nothing
 
         Try
 
@@ -34,7 +35,6 @@ Module basORCA_DrugCalculation2csv
                 strKubunName(intCount) = ""
             Next intCount
 
-            Dim Entries As FileIO.TextFieldParser
             Dim CurrentRow As String()
 
             ' The data file must be Shift_JIS encoded, comma separated, with the category number
@@ -64,7 +64,7 @@ Module basORCA_DrugCalculation2csv
             Return 1
 
         Finally
-
+            If Entries IsNot Nothing Then Entries.Close()
         End Try
 
     End Function

@@ -98,8 +98,8 @@ Public Class frmMain
                 Exit Sub
             End If
 
-            ' File_Out also returns 0 when the grid has no rows or an exception was logged, so the
-            ' saved message appears in those cases too.
+            ' File_Out also returns 0 when the grid has no rows, so the saved message appears then
+            ' too.
             Dim r1 As Integer = File_Out()
 
             If r1 = 0 Then
@@ -207,7 +207,7 @@ Public Class frmMain
         Catch ex As Exception
             ' A connection failure is recognised only by this text in the exception message; any
             ' other error shows the message as is.
-            If ex.Message.IndexOf("接続の確立に失敗") > 0 Then
+            If ex.Message.IndexOf("接続の確立に失敗") >= 0 Then
                 MessageBox.Show("ORCAに接続できません。", "ORCA接続エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 NpgsqlConnOpen = False
             Else
@@ -440,9 +440,9 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-            ' The exception is logged and 0 is still returned.
+            ' The exception is logged and -1 is returned, so the caller reports it as not saved.
             r1 = Log_Write("File_Out エラー", ex.Message)
-            intRtn = 0
+            intRtn = -1
 
         End Try
 
