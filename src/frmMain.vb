@@ -287,7 +287,7 @@ Public Class frmMain
 
         Dim wWSQL As String = ""
         Dim wWHere As String = ""
-        Dim wWHere2 As String = ""
+        Dim wKaisu As String = ""
 
         Dim r1 As Integer
 
@@ -304,7 +304,7 @@ Public Class frmMain
             wD = Integer.Parse(wDay.Substring(6, 2)).ToString
             ' Kaisu is the count for the chosen day; Set_Data multiplies each row's quantity by
             ' it.
-            wWHere2 = ",tbl_sryacct_main.day_" & wD & " AS Kaisu"
+            wKaisu = ",tbl_sryacct_main.day_" & wD & " AS Kaisu"
 
             wWHere = " WHERE tbl_sryacct_main.sryym='" & wY & "'"
             ' Only tbl_tensu rows with yukoedymd '99999999' join. Without this, every row sharing
@@ -366,31 +366,31 @@ Public Class frmMain
             ' with an equal dcode. PostgreSQL folds the unquoted alias DCode to dcode, which is
             ' the name read back.
             wWSQL = strWSelect1 &
-                        wWHere2 &
+                        wKaisu &
                         strWFrom1 &
                         wWHere &
                         strWWHERE1 &
                         " UNION ALL " &
                         strWSelect2 &
-                        wWHere2 &
+                        wKaisu &
                         strWFrom2 &
                         wWHere &
                         strWWHERE2 &
                         " UNION ALL " &
                         strWSelect3 &
-                        wWHere2 &
+                        wKaisu &
                         strWFrom3 &
                         wWHere &
                         strWWHERE3 &
                         " UNION ALL " &
                         strWSelect4 &
-                        wWHere2 &
+                        wKaisu &
                         strWFrom4 &
                         wWHere &
                         strWWHERE4 &
                         " UNION ALL " &
                         strWSelect5 &
-                        wWHere2 &
+                        wKaisu &
                         strWFrom5 &
                         wWHere &
                         strWWHERE5 &
