@@ -458,20 +458,15 @@ Public Class frmMain
         Dim intRtn As Integer = 0
 
         Dim wRowH As Integer = 0
-        Dim wRow As Integer = 0
         Dim wCount1 As Integer = 0
         Dim TCount1 As Integer = 1
         Dim TCount2 As Integer = 0
-        Dim TCount3 As Integer = 0
 
         Dim NRec As Integer = 0
 
         Dim wAry(10) As String
 
-        Dim wKensaCode As String = ""
         Dim wDCode As String = ""
-
-        Dim wStr As String
 
         Dim dblCount As Decimal = 0
 
